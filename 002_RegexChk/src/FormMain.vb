@@ -207,6 +207,9 @@ Public Class FormMain
         ' both.
         Me.textRegex1.ContextMenuStrip = Me._cmRegex
         Me.textRegex2.ContextMenuStrip = Me._cmRegex
+        ' Mono's TextBox has a menu of its own that hides ContextMenuStrip until it is removed.
+        Me.textRegex1.ContextMenu = Nothing
+        Me.textRegex2.ContextMenu = Nothing
 
         Dim form As New AwFormSetting
         form.RestoreSize(Me)

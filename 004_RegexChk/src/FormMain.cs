@@ -1107,6 +1107,9 @@ namespace RegexChk
             // items from either box affects both.
             textRegex1.ContextMenuStrip = _cmRegex;
             textRegex2.ContextMenuStrip = _cmRegex;
+            // Mono's TextBox has a menu of its own that hides ContextMenuStrip until it is removed.
+            textRegex1.ContextMenu = null;
+            textRegex2.ContextMenu = null;
 
             #region フォームの位置・サイズ
 
