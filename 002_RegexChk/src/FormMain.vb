@@ -109,7 +109,15 @@ Public Class FormMain
                     Exit Sub
                 End Try
             Else
-                file = New FileStream(fileName, FileMode.CreateNew, FileAccess.Write)
+                Try
+                    file = New FileStream(fileName, FileMode.CreateNew, FileAccess.Write)
+                Catch
+                    Dim ms As String
+                    ms = "Cannot save to this file.    "
+                    MessageBox.Show(ms, "Confirmation", MessageBoxButtons.OK, _
+                        MessageBoxIcon.Information)
+                    Exit Sub
+                End Try
             End If
             ' UTF-16 XML under a root Value element. ProductName and DataVersion must match on
             ' open, or the file is rejected.
@@ -288,6 +296,11 @@ Public Class FormMain
 
         ' An empty name, as from a cancelled dialog, leaves the current content untouched.
         If fileName <> "" Then
+            ' As with Close, unsaved edits are dropped only after the user permits it.
+            If Me.fileClose() = False Then
+                Exit Sub
+            End If
+
             Cursor.Current = Cursors.WaitCursor
 
             ' The fields are cleared before reading, so after a rejected file they hold whatever
@@ -297,8 +310,9 @@ Public Class FormMain
             Me.textRegex2.Clear()
             Me.listMatch.Items.Clear()
 
+            Dim file As FileStream = Nothing
             Try
-                Dim file As FileStream = New FileStream(fileName, FileMode.Open, _
+                file = New FileStream(fileName, FileMode.Open, _
                             FileAccess.Read)
                 Dim reader As XmlTextReader = New XmlTextReader(file)
                 ' With no resolver, external resources referenced by the file are not fetched.
@@ -326,6 +340,10 @@ Public Class FormMain
                 file.Close()
             Catch
                 errFile = True
+                ' A reader that throws partway leaves the file open until it is closed here.
+                If file IsNot Nothing Then
+                    file.Close()
+                End If
             End Try
 
             ' Both identifying elements must be present and equal. A file lacking either one is

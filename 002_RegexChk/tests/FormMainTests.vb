@@ -199,8 +199,16 @@ Public Class FormMainTests
         fill("x <1> & y", "a|b", "\d")
         dialogs(Sub() menu("File", "Save As"), choose(path))
         Assert.Equal(TITLE + "  " + System.IO.Path.GetFileName(path), _form.Text)
+        Dim missing As String = System.IO.Path.Combine(System.IO.Path.GetTempPath(), Guid.NewGuid().ToString(), "x.xml")
+        Dim refused As List(Of String) = dialogs(Sub() menu("File", "Save As"), choose(missing), press("OK"))
+        Assert.Contains("Cannot save to this file.", refused(1))
+        Assert.Equal(TITLE + "  " + System.IO.Path.GetFileName(path), _form.Text)
         dialogs(Sub() menu("File", "Close"))
-        dialogs(Sub() menu("File", "Open"), choose(path))
+        find(Of TextBox)("textSrc").Text = "edited"
+        Dim asked As List(Of String) = dialogs(Sub() menu("File", "Open"), choose(path), press("Cancel"))
+        Assert.Contains("Do you permit canceling the edited contents?", asked(1))
+        Assert.Equal("edited", find(Of TextBox)("textSrc").Text)
+        dialogs(Sub() menu("File", "Open"), choose(path), press("OK"))
         Assert.Equal(New String() {"x <1> & y", "a|b", "\d"}, texts())
 
         Dim other As String = tempFile(File.ReadAllText(path).Replace("<DataVersion>" + AppValue.DataVersion + "<", "<DataVersion>0.0<"))

@@ -876,11 +876,20 @@ namespace RegexChk
 
 				FileStream fs;
 
-				// A path that does not exist yet is opened with CreateNew and has no try block, so
-				// errors there are not caught. An existing file is truncated with Create.
+				// A path that does not exist yet is opened with CreateNew, and an existing file is
+				// truncated with Create. If either cannot be opened, the message is shown.
 				if (File.Exists(fileName) == false)
 				{
-					fs = new FileStream(fileName, FileMode.CreateNew, FileAccess.Write);
+					try
+					{
+						fs = new FileStream(fileName, FileMode.CreateNew, FileAccess.Write);
+					}
+					catch
+					{
+						string msg = "Cannot save to this file.    ";
+						MessageBox.Show(msg, "Confirmation", MessageBoxButtons.OK, MessageBoxIcon.Information);
+						return;
+					}
 				}
 				else
 				{
@@ -1084,6 +1093,12 @@ namespace RegexChk
 				return;
 			}
 
+			// As with Close, unsaved edits are dropped only after the user permits it.
+			if (fileClose() == false)
+			{
+				return;
+			}
+
 			// Reads a file.
 			Cursor.Current = Cursors.WaitCursor;
 
@@ -1095,9 +1110,10 @@ namespace RegexChk
 
 			listMatch.Items.Clear();
 
+			FileStream fs = null;
 			try
 			{
-				FileStream fs = new FileStream(loFileName, FileMode.Open, FileAccess.Read);
+				fs = new FileStream(loFileName, FileMode.Open, FileAccess.Read);
 				XmlTextReader xr = new XmlTextReader(fs);
 				// With no resolver, external entities and DTD references in the opened file are
 				// not fetched.
@@ -1150,6 +1166,11 @@ namespace RegexChk
 			catch
 			{
 				isErrorOccurred = true;
+				// A reader that throws partway leaves the file open until it is closed here.
+				if (fs != null)
+				{
+					fs.Close();
+				}
 			}
 
 			// Confirms whether data is right.

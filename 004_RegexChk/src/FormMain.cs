@@ -970,11 +970,27 @@ namespace RegexChk
                 else
                 {
                     // CreateNew is used here because the file was just found not to exist.
-                    System.IO.FileStream fsi = new System.IO.FileStream(
-                          fileName
-                        , System.IO.FileMode.CreateNew
-                        , System.IO.FileAccess.Write
-                        );
+                    System.IO.FileStream fsi;
+
+                    try
+                    {
+                        fsi = new System.IO.FileStream(
+                              fileName
+                            , System.IO.FileMode.CreateNew
+                            , System.IO.FileAccess.Write
+                            );
+                    }
+                    catch
+                    {
+                        string message = "Cannot save to this file.    ";
+                        MessageBox.Show(
+                              message
+                            , "Confirmation"
+                            , MessageBoxButtons.OK
+                            , MessageBoxIcon.Asterisk
+                            );
+                        return;
+                    }
 
                     XmlTextWriter xtwo = new XmlTextWriter(fsi, Encoding.Unicode);
                     xtwo.Formatting = Formatting.Indented;
@@ -1232,6 +1248,12 @@ namespace RegexChk
 
             if (fileName != "")
             {
+                // As with Close, unsaved edits are dropped only after the user permits it.
+                if (!fileClose())
+                {
+                    return;
+                }
+
                 Cursor.Current = Cursors.WaitCursor;
 
                 // All fields are cleared first, so an element missing from the file leaves its box
@@ -1241,7 +1263,7 @@ namespace RegexChk
                 textRegex2.Clear();
                 listMatch.Items.Clear();
 
-                System.IO.FileStream fsi;
+                System.IO.FileStream fsi = null;
                 XmlTextReader xtri;
 
                 try
@@ -1304,8 +1326,12 @@ namespace RegexChk
                 catch
                 {
                     // A failure to open or parse the file counts as bad data. Whatever fields were
-                    // read before the failure stay in the boxes.
+                    // read before the failure stay in the boxes, and the file is closed.
                     err = true;
+                    if (fsi != null)
+                    {
+                        fsi.Close();
+                    }
                 }
 
                 // The file becomes the current file only when no check failed and both identifying

@@ -201,8 +201,16 @@ namespace RegexChk.Tests
 			fill("x <1> & y", "a|b", @"\d");
 			dialogs(() => Ui.Menu(_form, "File", "Save As"), choose(path));
 			Assert.Equal(TITLE + "  " + Path.GetFileName(path), _form.Text);
+			string missing = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString(), "x.xml");
+			List<string> refused = dialogs(() => Ui.Menu(_form, "File", "Save As"), choose(missing), press("OK"));
+			Assert.Contains("Cannot save to this file.", refused[1]);
+			Assert.Equal(TITLE + "  " + Path.GetFileName(path), _form.Text);
 			dialogs(() => Ui.Menu(_form, "File", "Close"));
-			dialogs(() => Ui.Menu(_form, "File", "Open"), choose(path));
+			find<TextBox>("textSrc").Text = "edited";
+			List<string> asked = dialogs(() => Ui.Menu(_form, "File", "Open"), choose(path), press("Cancel"));
+			Assert.Contains("Do you permit canceling the edited contents?", asked[1]);
+			Assert.Equal("edited", find<TextBox>("textSrc").Text);
+			dialogs(() => Ui.Menu(_form, "File", "Open"), choose(path), press("OK"));
 			Assert.Equal("x <1> & y", find<TextBox>("textSrc").Text);
 			Assert.Equal("a|b", find<TextBox>("textRegex1").Text);
 			Assert.Equal(@"\d", find<TextBox>("textRegex2").Text);
