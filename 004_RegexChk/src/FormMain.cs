@@ -1326,8 +1326,9 @@ namespace RegexChk
                 catch
                 {
                     // A failure to open or parse the file counts as bad data. Whatever fields were
-                    // read before the failure stay in the boxes, and the file is closed.
+                    // read before the failure stay in the boxes.
                     err = true;
+                    // A reader that throws partway leaves the file open until it is closed here.
                     if (fsi != null)
                     {
                         fsi.Close();
