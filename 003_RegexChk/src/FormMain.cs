@@ -31,7 +31,7 @@ namespace RegexChk
 
 		private TextBox textSrc;
 		private MainMenu mainMenu1;
-		private MenuItem menuItem15;
+		private MenuItem menuToolEntryRepeatLine1;
 		private MenuItem menuToolEntry;
 		private MenuItem menuToolEntryRepeat;
 		private MenuItem menuToolEntryCharSet;
@@ -180,7 +180,7 @@ namespace RegexChk
 			this.menuToolEntryRepeat04 = new System.Windows.Forms.MenuItem();
 			this.menuToolEntryRepeat05 = new System.Windows.Forms.MenuItem();
 			this.menuToolEntryRepeat06 = new System.Windows.Forms.MenuItem();
-			this.menuItem15 = new System.Windows.Forms.MenuItem();
+			this.menuToolEntryRepeatLine1 = new System.Windows.Forms.MenuItem();
 			this.menuToolEntryRepeat07 = new System.Windows.Forms.MenuItem();
 			this.menuToolEntryRepeat08 = new System.Windows.Forms.MenuItem();
 			this.menuToolEntryRepeat09 = new System.Windows.Forms.MenuItem();
@@ -502,7 +502,7 @@ namespace RegexChk
 																								this.menuToolEntryRepeat04,
 																								this.menuToolEntryRepeat05,
 																								this.menuToolEntryRepeat06,
-																								this.menuItem15,
+																								this.menuToolEntryRepeatLine1,
 																								this.menuToolEntryRepeat07,
 																								this.menuToolEntryRepeat08,
 																								this.menuToolEntryRepeat09,
@@ -546,10 +546,10 @@ namespace RegexChk
 			this.menuToolEntryRepeat06.Text = "{n,m}  ---  From n to m Times";
 			this.menuToolEntryRepeat06.Click += new System.EventHandler(this.menuToolEntryRepeat06_Click);
 			// 
-			// menuItem15
+			// menuToolEntryRepeatLine1
 			// 
-			this.menuItem15.Index = 6;
-			this.menuItem15.Text = "-";
+			this.menuToolEntryRepeatLine1.Index = 6;
+			this.menuToolEntryRepeatLine1.Text = "-";
 			// 
 			// menuToolEntryRepeat07
 			// 
