@@ -1081,14 +1081,14 @@ namespace RegexChk
 			bool isErrorOccurred = false;
 			bool isRightFile = false;
 			bool isRightVersion = false;
-			string fileName;
+			string value;
 
 			// Inputs a file name.
-			string loFileName = AwFileDialog.GetOpenFileName("Open", "", "XML files (*.xml)|*.xml|All files (*.*)|*.*");
+			string fileName = AwFileDialog.GetOpenFileName("Open", "", "XML files (*.xml)|*.xml|All files (*.*)|*.*");
 
 			// Nothing is done when the file name was not input.
 			this.Update();
-			if (loFileName == "")
+			if (fileName == "")
 			{
 				return;
 			}
@@ -1113,7 +1113,7 @@ namespace RegexChk
 			FileStream fs = null;
 			try
 			{
-				fs = new FileStream(loFileName, FileMode.Open, FileAccess.Read);
+				fs = new FileStream(fileName, FileMode.Open, FileAccess.Read);
 				XmlTextReader xr = new XmlTextReader(fs);
 				// With no resolver, external entities and DTD references in the opened file are
 				// not fetched.
@@ -1127,8 +1127,8 @@ namespace RegexChk
 					switch (string.Intern(xr.Name))
 					{
 						case "ProductName":
-							fileName = xr.ReadString();
-							if (fileName == Application.ProductName)
+							value = xr.ReadString();
+							if (value == Application.ProductName)
 							{
 								isRightFile = true;
 							}
@@ -1138,8 +1138,8 @@ namespace RegexChk
 							}
 							break;
 						case "DataVersion":
-							fileName = xr.ReadString();
-							if (fileName == AppValue.DataVersion)
+							value = xr.ReadString();
+							if (value == AppValue.DataVersion)
 							{
 								isRightVersion = true;
 							}
@@ -1176,7 +1176,7 @@ namespace RegexChk
 			// Confirms whether data is right.
 			if (isErrorOccurred == false && isRightFile != false && isRightVersion != false)
 			{
-				_currentFileName = loFileName;
+				_currentFileName = fileName;
 			}
 			else
 			{
@@ -1211,11 +1211,11 @@ namespace RegexChk
 		private void menuFileSaveAs_Click(object sender, System.EventArgs e)
 		{
 			// Inputs a file name.
-			string loFileName = AwFileDialog.GetSaveFileName("Save", "", "", "XML files (*.xml)|*.xml|All files (*.*)|*.*");
+			string fileName = AwFileDialog.GetSaveFileName("Save", "", "", "XML files (*.xml)|*.xml|All files (*.*)|*.*");
 
 			// Saves.
 			this.Update();
-			save(loFileName);
+			save(fileName);
 		}
 
 		private void menuFileClose_Click(object sender, System.EventArgs e)
