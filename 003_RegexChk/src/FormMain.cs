@@ -1124,7 +1124,7 @@ namespace RegexChk
 					// Element names are matched regardless of nesting, so any element named Src,
 					// Regex1 or Regex2 anywhere in the file fills the boxes. ReadString moves the
 					// reader past the element's text, and the loop then continues from there.
-					switch (string.Intern(xr.Name))
+					switch (xr.Name)
 					{
 						case "ProductName":
 							value = xr.ReadString();
@@ -1174,7 +1174,7 @@ namespace RegexChk
 			}
 
 			// Confirms whether data is right.
-			if (isErrorOccurred == false && isRightFile != false && isRightVersion != false)
+			if (isErrorOccurred == false && isRightFile == true && isRightVersion == true)
 			{
 				_currentFileName = fileName;
 			}
