@@ -152,21 +152,21 @@ Public Class FormMain
         ' Stays True only while all three fields equal the snapshot taken at the last open, save
         ' or close. Any difference turns it False, and the user is asked before the edits are
         ' discarded.
-        Dim isChanged As Boolean = True
+        Dim isUnchanged As Boolean = True
 
         If Me._originalSrc <> Me.textSrc.Text Then
-            isChanged = False
+            isUnchanged = False
         End If
 
         If Me._originalRegex1 <> Me.textRegex1.Text Then
-            isChanged = False
+            isUnchanged = False
         End If
 
         If Me._originalRegex2 <> Me.textRegex2.Text Then
-            isChanged = False
+            isUnchanged = False
         End If
 
-        If isChanged = False Then
+        If isUnchanged = False Then
             Dim ms As String
             ms = "Do you permit canceling the edited contents?    "
             If MessageBox.Show(ms, "Confirmation", MessageBoxButtons.OKCancel, _

@@ -1037,24 +1037,24 @@ namespace RegexChk
         {
             // This stays true only when all three fields still equal the baselines taken at the
             // last open or save.
-            bool flag = true;
+            bool isUnchanged = true;
             
             if (_originalSrc != textSrc.Text)
             {
-                flag = false;
+                isUnchanged = false;
             }
             
             if (_originalRegex1 != textRegex1.Text)
             {
-                flag = false;
+                isUnchanged = false;
             }
             
             if (_originalRegex2 != textRegex2.Text)
             {
-                flag = false;
+                isUnchanged = false;
             }
             
-            if (!flag)
+            if (!isUnchanged)
             {
                 string message = "Do you permit canceling the edited contents?    ";
                 
