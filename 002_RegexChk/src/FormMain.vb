@@ -384,11 +384,11 @@ Public Class FormMain
 
     Private Sub menuFileSaveAs_Click(ByVal sender As System.Object, _
         ByVal e As System.EventArgs) Handles menuFileSaveAs.Click
-        Dim fileDialog As String
-        fileDialog = AwFileDialog.GetSaveFileName("Save", "", "", "XML files (*.xml)|*.xml|All files (*.*)|*.*")
+        Dim fileName As String
+        fileName = AwFileDialog.GetSaveFileName("Save", "", "", "XML files (*.xml)|*.xml|All files (*.*)|*.*")
         Me.Update()
 
-        save(fileDialog)
+        save(fileName)
     End Sub
 
     Private Sub menuFileClose_Click(ByVal sender As System.Object, _
