@@ -219,9 +219,9 @@ Public Class FormMain
         Me.textRegex1.ContextMenu = Nothing
         Me.textRegex2.ContextMenu = Nothing
 
-        Dim form As New AwFormSetting
-        form.RestoreSize(Me)
-        form.RestoreLocation(Me)
+        Dim formSetting As New AwFormSetting
+        formSetting.RestoreSize(Me)
+        formSetting.RestoreLocation(Me)
         ' Set only after the restore, so Resize events raised by the restore cannot write the
         ' stored size and position back before they are applied.
         Me._permitSave = True
@@ -245,9 +245,9 @@ Public Class FormMain
             e.Cancel = True
         End If
 
-        Dim form As New AwFormSetting
-        form.SaveSize(Me)
-        form.SaveLocation(Me)
+        Dim formSetting As New AwFormSetting
+        formSetting.SaveSize(Me)
+        formSetting.SaveLocation(Me)
 
         Dim ini As New AwIni
         ini.WriteValue(Me.Name, "SplitterDistance", Me.splitContainer1.SplitterDistance.ToString())
@@ -273,9 +273,9 @@ Public Class FormMain
 
         ' Once loading is done, size and position are stored on every resize, not only on close.
         If Me._permitSave = True Then
-            Dim form As New AwFormSetting
-            form.SaveSize(Me)
-            form.SaveLocation(Me)
+            Dim formSetting As New AwFormSetting
+            formSetting.SaveSize(Me)
+            formSetting.SaveLocation(Me)
         End If
     End Sub
 

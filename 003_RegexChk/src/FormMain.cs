@@ -1002,17 +1002,17 @@ namespace RegexChk
 			textRegex2.ContextMenu = _cmRegex;
 
 			// Inputs the setting value.
-			AwFormSetting sfmAppForm = new AwFormSetting();
-			sfmAppForm.RestoreSize(this);
-			sfmAppForm.RestoreLocation(this);
+			AwFormSetting formSetting = new AwFormSetting();
+			formSetting.RestoreSize(this);
+			formSetting.RestoreLocation(this);
 			_permitSave = true;
 
-			AwIni aini = new AwIni();
+			AwIni ini = new AwIni();
 			try
 			{
 				// A missing or non-numeric stored value makes Parse throw. The exception is
 				// swallowed so the designer's splitter position stays in place.
-				splitter1.SplitPosition = Int32.Parse(aini.GetValue(Name, "SplitPosition", ""));
+				splitter1.SplitPosition = Int32.Parse(ini.GetValue(Name, "SplitPosition", ""));
 			}
 			catch
 			{
@@ -1032,12 +1032,12 @@ namespace RegexChk
 			}
 
 			// Saves the setting value.
-			AwFormSetting sfmAppForm = new AwFormSetting();
-			sfmAppForm.SaveSize(this);
-			sfmAppForm.SaveLocation(this);
+			AwFormSetting formSetting = new AwFormSetting();
+			formSetting.SaveSize(this);
+			formSetting.SaveLocation(this);
 
-			AwIni aini = new AwIni();
-			aini.WriteValue(Name, "SplitPosition", splitter1.SplitPosition.ToString());
+			AwIni ini = new AwIni();
+			ini.WriteValue(Name, "SplitPosition", splitter1.SplitPosition.ToString());
 		}
 
 		/// <summary>
@@ -1070,9 +1070,9 @@ namespace RegexChk
 			// Saves the setting value.
 			if (_permitSave == true)
 			{
-				AwFormSetting sfmAppForm = new AwFormSetting();
-				sfmAppForm.SaveSize(this);
-				sfmAppForm.SaveLocation(this);
+				AwFormSetting formSetting = new AwFormSetting();
+				formSetting.SaveSize(this);
+				formSetting.SaveLocation(this);
 			}
 		}
 
@@ -1572,9 +1572,9 @@ namespace RegexChk
 		private void splitter1_SplitterMoved(object sender, System.Windows.Forms.SplitterEventArgs e)
 		{
 			// Saves the setting value.
-			AwIni aini = new AwIni();
+			AwIni ini = new AwIni();
 			// The position is written on every move, not only at shutdown.
-			aini.WriteValue(Name, "SplitPosition", splitter1.SplitPosition.ToString());
+			ini.WriteValue(Name, "SplitPosition", splitter1.SplitPosition.ToString());
 		}
 	}
 }

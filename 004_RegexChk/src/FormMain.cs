@@ -1131,10 +1131,10 @@ namespace RegexChk
 
             // Size and location are restored before _permitSave is set, so Resize events raised by
             // the restore do not save values over the stored ones.
-            AwFormSetting _AwFormSetting = new AwFormSetting();
+            AwFormSetting formSetting = new AwFormSetting();
 
-            _AwFormSetting.RestoreSize(this);
-            _AwFormSetting.RestoreLocation(this);
+            formSetting.RestoreSize(this);
+            formSetting.RestoreLocation(this);
 
             //サイズ変更を通知するイベントよりも、設定を読み込むイベントが後であるので、
             //変更前のサイズを取得してしまうので、これを回避する方法で書いています。
@@ -1144,7 +1144,7 @@ namespace RegexChk
 
             #region Splitter
 
-            AwIni _AwIni = new AwIni();
+            AwIni ini = new AwIni();
 
             try
             {
@@ -1152,7 +1152,7 @@ namespace RegexChk
                 // allowed range can throw too. Both are swallowed, and the designer value of 224
                 // stays.
                 this.splitContainer1.SplitterDistance = Int32.Parse(
-                      _AwIni.GetValue(this.Name, "SplitterDistance", "")
+                      ini.GetValue(this.Name, "SplitterDistance", "")
                     );
             }
             catch
@@ -1174,13 +1174,13 @@ namespace RegexChk
                 e.Cancel = true;
             }
 
-            AwFormSetting _AwFormSetting = new AwFormSetting();
+            AwFormSetting formSetting = new AwFormSetting();
 
-            _AwFormSetting.SaveSize(this);
-            _AwFormSetting.SaveLocation(this);
+            formSetting.SaveSize(this);
+            formSetting.SaveLocation(this);
 
-            AwIni _AwIni = new AwIni();
-            _AwIni.WriteValue(
+            AwIni ini = new AwIni();
+            ini.WriteValue(
                   this.Name
                 , "SplitterDistance"
                 , splitContainer1.SplitterDistance.ToString()
@@ -1216,10 +1216,10 @@ namespace RegexChk
             // Saving during resize is skipped until load has finished restoring the stored size.
             if (_permitSave)
             {
-                AwFormSetting _AwFormSetting = new AwFormSetting();
+                AwFormSetting formSetting = new AwFormSetting();
 
-                _AwFormSetting.SaveSize(this);
-                _AwFormSetting.SaveLocation(this);
+                formSetting.SaveSize(this);
+                formSetting.SaveLocation(this);
             }
         }
 
