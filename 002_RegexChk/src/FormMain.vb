@@ -96,29 +96,21 @@ Public Class FormMain
             Cursor.Current = Cursors.WaitCursor
 
             Dim file As FileStream
-            If System.IO.File.Exists(fileName) = True Then
-                Try
+            Try
+                If System.IO.File.Exists(fileName) = True Then
                     ' Create truncates the existing file. If it cannot be opened, the message is
                     ' shown and nothing is written.
                     file = New FileStream(fileName, FileMode.Create, FileAccess.Write)
-                Catch
-                    Dim ms As String
-                    ms = "Cannot save to this file.    "
-                    MessageBox.Show(ms, "Confirmation", MessageBoxButtons.OK, _
-                        MessageBoxIcon.Information)
-                    Exit Sub
-                End Try
-            Else
-                Try
+                Else
                     file = New FileStream(fileName, FileMode.CreateNew, FileAccess.Write)
-                Catch
-                    Dim ms As String
-                    ms = "Cannot save to this file.    "
-                    MessageBox.Show(ms, "Confirmation", MessageBoxButtons.OK, _
-                        MessageBoxIcon.Information)
-                    Exit Sub
-                End Try
-            End If
+                End If
+            Catch
+                Dim ms As String
+                ms = "Cannot save to this file.    "
+                MessageBox.Show(ms, "Confirmation", MessageBoxButtons.OK, _
+                    MessageBoxIcon.Information)
+                Exit Sub
+            End Try
             ' UTF-16 XML under a root Value element. ProductName and DataVersion must match on
             ' open, or the file is rejected.
             Dim writer As XmlTextWriter = New XmlTextWriter(file, Encoding.Unicode)

@@ -878,31 +878,22 @@ namespace RegexChk
 
 				// A path that does not exist yet is opened with CreateNew, and an existing file is
 				// truncated with Create. If either cannot be opened, the message is shown.
-				if (File.Exists(fileName) == false)
+				try
 				{
-					try
+					if (File.Exists(fileName) == false)
 					{
 						fs = new FileStream(fileName, FileMode.CreateNew, FileAccess.Write);
 					}
-					catch
-					{
-						string msg = "Cannot save to this file.    ";
-						MessageBox.Show(msg, "Confirmation", MessageBoxButtons.OK, MessageBoxIcon.Information);
-						return;
-					}
-				}
-				else
-				{
-					try
+					else
 					{
 						fs = new FileStream(fileName, FileMode.Create, FileAccess.Write);
 					}
-					catch
-					{
-						string msg = "Cannot save to this file.    ";
-						MessageBox.Show(msg, "Confirmation", MessageBoxButtons.OK, MessageBoxIcon.Information);
-						return;
-					}
+				}
+				catch
+				{
+					string msg = "Cannot save to this file.    ";
+					MessageBox.Show(msg, "Confirmation", MessageBoxButtons.OK, MessageBoxIcon.Information);
+					return;
 				}
 
 				// The file is written as UTF-16. The open routine checks ProductName and
